@@ -123,8 +123,9 @@ Public Class frmCFOPxSIT
             Me.cmbCFOP.DisplayMember = Trim("Cfop")
             Me.cmbCFOP.DataSource = dt
             ' Binding selects the first row. Clearing the text keeps that value from becoming a
-            ' filter.
+            ' filter, and clearing the selection lets a user pick it.
             Me.cmbCFOP.Text = ""
+            Me.cmbCFOP.SelectedIndex = -1
 
 
             sql = "select distinct SitTributaria from SitTributaria"
@@ -136,6 +137,7 @@ Public Class frmCFOPxSIT
             Me.cmbCST.DisplayMember = Trim("SitTributaria")
             Me.cmbCST.DataSource = dt
             Me.cmbCST.Text = ""
+            Me.cmbCST.SelectedIndex = -1
 
 
             sql = "select distinct SitTributariaNfe from SitTributaria"
@@ -147,6 +149,7 @@ Public Class frmCFOPxSIT
             Me.cmbCSTNFe.DisplayMember = "SitTributariaNfe"
             Me.cmbCSTNFe.DataSource = dt
             Me.cmbCSTNFe.Text = ""
+            Me.cmbCSTNFe.SelectedIndex = -1
 
 
             sql = "SELECT distinct Estado FROM SitTributaria"
@@ -158,6 +161,7 @@ Public Class frmCFOPxSIT
             Me.cmbEstado.DisplayMember = Trim("Estado")
             Me.cmbEstado.DataSource = dt
             Me.cmbEstado.Text = ""
+            Me.cmbEstado.SelectedIndex = -1
 
 
             sql = "SELECT distinct Natureza FROM SitTributaria"
@@ -169,6 +173,7 @@ Public Class frmCFOPxSIT
             Me.cmbNatureza.DisplayMember = "Natureza"
             Me.cmbNatureza.DataSource = dt
             Me.cmbNatureza.Text = ""
+            Me.cmbNatureza.SelectedIndex = -1
 
         Catch ex As Exception
             MsgBox("Erro ao Carregar Combos" & ex.Message, MsgBoxStyle.Critical, "Garmevio!")
