@@ -126,7 +126,7 @@ Public Class RegraDAO : Implements IRegraDAO
         ' Natureza and Pessoa all match; the other columns are not compared. Trim runs before the
         ' Try, so a Nothing SitTributaria or SitTributariaNfe raises to the caller instead of
         ' showing a message.
-        adicionaParametros(regra.Estado, regra.SitTributaria.Trim(), regra.SitTributariaNfe.Trim(), regra.Cfop, regra.Natureza, regra.Pessoa)
+        adicionaParametros(Mid(regra.Estado, 1, 2), regra.SitTributaria.Trim(), regra.SitTributariaNfe.Trim(), regra.Cfop, regra.Natureza, regra.Pessoa)
 
         Try
             Dim reader As OleDbDataReader
@@ -165,7 +165,7 @@ Public Class RegraDAO : Implements IRegraDAO
         Dim con As New OleDbConnection(ConnectionStringNFe)
         cmd = New OleDbCommand(sql, con)
         ' Same duplicate key as verificaRegraExistenteAdd, with the same Trim rule.
-        adicionaParametros(regra.Estado, regra.SitTributaria.Trim(), regra.SitTributariaNfe.Trim(), regra.Cfop, regra.Natureza, regra.Pessoa)
+        adicionaParametros(Mid(regra.Estado, 1, 2), regra.SitTributaria.Trim(), regra.SitTributariaNfe.Trim(), regra.Cfop, regra.Natureza, regra.Pessoa)
 
         Try
             Dim reader As OleDbDataReader

@@ -136,4 +136,29 @@ Public Class RuleTests
                   End Sub)
     End Sub
 
+    <Fact>
+    Public Sub AnOutOfStateRuleIsFoundAsItIsStored()
+        Tela.Roda(Sub(t)
+                      Tela.Regra("nfe01", 1, "XX", "F", "6102", "Venda de Mercadoria")
+                      Tela.Regra("nfe01", 2, "XX", "J", "6102", "Venda de Mercadoria")
+                      Dim f = t.Principal()
+                      f.btnNovo.PerformClick()
+                      Dim c = t.Cadastro()
+                      Tela.Preenche(c, "XX - (Fora do Estado)", "6102")
+                      c.chkPessoaFisica.Checked = True
+                      c.btnSalvar.PerformClick()
+                      Assert.Contains("Já Existe", t.Mensagens.Single())
+
+                      Tela.Seleciona(f.dgvRegras, 1)
+                      f.btnEditar.PerformClick()
+                      c.cmbEstado.SelectedIndex = c.cmbEstado.FindStringExact("XX - (Fora do Estado)")
+                      c.cmbCFOP.Text = "6102"
+                      c.chkPessoaJuridica.Checked = False
+                      c.chkPessoaFisica.Checked = True
+                      c.btnSalvar.PerformClick()
+                      Assert.Equal("Está Regra Ja Existente!", t.Mensagens(1))
+                      Assert.Equal({"F", "J"}, Tela.Regras("nfe01").Rows.Cast(Of DataRow).Select(Function(r) r("Pessoa")))
+                  End Sub)
+    End Sub
+
 End Class
