@@ -86,7 +86,7 @@ Friend Class Tela
         Return Application.OpenForms.OfType(Of frmRegra).Single()
     End Function
 
-    ''' <summary>Fills "Cadastro de Regra" as a user does, for a rule of Venda de Mercadoria in SP.</summary>
+    ''' <summary>Fills "Cadastro de Regra" as a user does, for a rule of Venda de Mercadoria.</summary>
     Public Shared Sub Preenche(ByVal c As frmRegra, ByVal estado As String, ByVal cfop As String)
         c.cmbEstado.Text = estado
         c.cmbNatureza.Text = "Venda de Mercadoria"
