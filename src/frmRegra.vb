@@ -294,7 +294,9 @@ Public Class frmRegra 'aqui se cria a classe e assim se implementa a Resgra
 
             ElseIf TypeOf item Is ComboBox Then
                 Dim cmb As ComboBox = TryCast(item, ComboBox)
-                ' Setting -1 fires each combo's SelectedIndexChanged handler.
+                ' Setting -1 fires each combo's SelectedIndexChanged handler. Under Mono a bound combo
+                ' whose row was not the first falls back to its first row on the first -1.
+                cmb.SelectedIndex = -1
                 cmb.SelectedIndex = -1
             ElseIf TypeOf item Is CheckBox Then
                 Dim chk As CheckBox = TryCast(item, CheckBox)

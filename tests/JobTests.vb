@@ -90,6 +90,7 @@ Public Class JobTests
                       Assert.Equal(2, f.dgvRegras.Rows.Count)
 
                       f.btnNovo.PerformClick()
+                      Assert.Equal({"", "", -1}, {c.cmbNatureza.Text, c.cmbCST.Text, c.cmbNatureza.SelectedIndex})
                       Tela.Preenche(c, "SP", "5102")
                       c.chkPessoaFisica.Checked = True
                       t.Mensagens.Clear()
