@@ -65,15 +65,24 @@ Namespace Global.System.Data.OleDb
             Return Regex.Replace(sql, "'\s*\+|\+\s*'", Function(m As Match) m.Value.Replace("+", "||"))
         End Function
 
+        ' Each run goes through a copy that is disposed at once: SQLite keeps the file open while a
+        ' command that ran on it lives, so closing the connection would not release the file as in
+        ' Jet.
+        Friend Function Executa(Of T)(ByVal roda As Func(Of SqliteCommand, T)) As T
+            Using copia As SqliteCommand = DirectCast(sqlite.Clone(), SqliteCommand)
+                Return roda(copia)
+            End Using
+        End Function
+
         Public Function ExecuteNonQuery() As Integer
-            Return sqlite.ExecuteNonQuery()
+            Return Executa(Function(c) c.ExecuteNonQuery())
         End Function
 
         ' The rows are read at once, so a reader that the code leaves open holds no lock on the
         ' file and blocks no later write, as in Jet.
         Public Function ExecuteReader(Optional ByVal behavior As CommandBehavior = CommandBehavior.Default) As OleDbDataReader
             Dim linhas As New DataTable
-            Call New SqliteDataAdapter(sqlite).Fill(linhas)
+            Executa(Function(c) New SqliteDataAdapter(c).Fill(linhas))
             Return New OleDbDataReader(linhas, If(behavior = CommandBehavior.CloseConnection, conexao, Nothing))
         End Function
     End Class
@@ -127,7 +136,7 @@ Namespace Global.System.Data.OleDb
 
         ' Opens the connection when it is closed, and closes it again afterwards.
         Public Function Fill(ByVal dataTable As DataTable) As Integer
-            Return New SqliteDataAdapter(comando.sqlite).Fill(dataTable)
+            Return comando.Executa(Function(c) New SqliteDataAdapter(c).Fill(dataTable))
         End Function
     End Class
 
