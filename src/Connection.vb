@@ -64,6 +64,8 @@ Public Class Connection
         Finally
             If dtreader IsNot Nothing Then
                 dtreader.Close()
+            Else
+                Conex.Close()
             End If
         End Try
     End Function

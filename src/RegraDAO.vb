@@ -85,6 +85,8 @@ Public Class RegraDAO : Implements IRegraDAO
             MsgBox("Regra Para Pessoa " & pessoa & vbNewLine & " Adicionada com Sucesso!", MsgBoxStyle.Information, "Garmevio !")
         Catch ex As Exception
             MsgBox("(Adiciona Regra) | Erro:" & ex.Message, MsgBoxStyle.Critical, "Garmevio")
+        Finally
+            Connection.disconnect(con)
         End Try
 
     End Sub
@@ -105,6 +107,8 @@ Public Class RegraDAO : Implements IRegraDAO
             Next
         Catch ex As Exception
             MsgBox("(Deletar Regra) | Erro:" & ex.Message, MsgBoxStyle.Critical, "Garmevio")
+        Finally
+            Connection.disconnect(con)
         End Try
     End Sub
 
@@ -145,6 +149,8 @@ Public Class RegraDAO : Implements IRegraDAO
         Catch ex As Exception
             MsgBox("(Verifica Regra Existente Add) | Erro: " & ex.Message, MsgBoxStyle.Information, "Garmevio !")
 
+        Finally
+            Connection.disconnect(con)
         End Try
 
     End Function
@@ -190,6 +196,8 @@ Public Class RegraDAO : Implements IRegraDAO
         Catch ex As Exception
             MsgBox("(Verifica Regra Existente) | Erro: " & ex.Message, MsgBoxStyle.Information, "Garmevio !")
 
+        Finally
+            Connection.disconnect(con)
         End Try
 
     End Function
@@ -253,6 +261,8 @@ Public Class RegraDAO : Implements IRegraDAO
 
         Catch ex As Exception
             MsgBox("(Retorna Regime) | Erro: " & ex.Message, MsgBoxStyle.Information, "Garmevio !")
+        Finally
+            Connection.disconnect(con)
         End Try
 
     End Function
@@ -280,6 +290,8 @@ Public Class RegraDAO : Implements IRegraDAO
 
         Catch ex As Exception
             MsgBox("(Retorna Maior Cod Regra) | Erro: " & ex.Message, MsgBoxStyle.Information, "Garmevio !")
+        Finally
+            Connection.disconnect(con)
         End Try
     End Function
 
@@ -324,6 +336,8 @@ Public Class RegraDAO : Implements IRegraDAO
             MsgBox("Regra Alterada com Sucesso!", MsgBoxStyle.Information, "Garmevio !")
         Catch ex As Exception
             MsgBox("(Alterar Regra) | Erro:" & ex.Message, MsgBoxStyle.Critical, "Garmevio")
+        Finally
+            Connection.disconnect(con)
         End Try
 
     End Sub
@@ -339,6 +353,8 @@ Public Class RegraDAO : Implements IRegraDAO
             cmd.ExecuteNonQuery()
         Catch ex As Exception
             MsgBox("(Deletar Regra) | Erro:" & ex.Message, MsgBoxStyle.Critical, "Garmevio")
+        Finally
+            Connection.disconnect(con)
         End Try
 
     End Sub

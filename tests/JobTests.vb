@@ -88,6 +88,7 @@ Public Class JobTests
                       Assert.Equal("000", regras.Rows(0)("SitTributaria"))
                       Assert.Equal("5102", regras.Rows(0)("Cfop"))
                       Assert.Equal(2, f.dgvRegras.Rows.Count)
+                      Assert.Equal(0, Tela.Abertos("nfe01"))
 
                       f.btnNovo.PerformClick()
                       Assert.Equal({"", "", -1}, {c.cmbNatureza.Text, c.cmbCST.Text, c.cmbNatureza.SelectedIndex})
@@ -125,6 +126,7 @@ Public Class JobTests
                       Assert.Equal(-1L, regra("OperacaoPropria"))
                       Assert.Equal(3, Tela.Regras("nfe01").Rows.Count)
                       Assert.Equal(3, f.dgvRegras.Rows.Count)
+                      Assert.Equal(0, Tela.Abertos("nfe01"))
                   End Sub)
     End Sub
 
@@ -183,6 +185,7 @@ Public Class JobTests
                       Assert.Contains("Serão Deletadas 2 Regras", t.Mensagens(1))
                       Assert.Equal(0, Tela.Regras("nfe01").Rows.Count)
                       Assert.Equal(0, f.dgvRegras.Rows.Count)
+                      Assert.Equal(0, Tela.Abertos("nfe01"))
                   End Sub)
     End Sub
 

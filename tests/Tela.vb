@@ -71,6 +71,12 @@ Friend Class Tela
                 codigo, estado, cst, cst, cfop, operacaoPropria, natureza, pessoa)
     End Sub
 
+    ''' <summary>How many handles this process holds open on one of the database files.</summary>
+    Public Shared Function Abertos(ByVal banco As String) As Integer
+        Return Directory.GetFiles("/proc/self/fd").Select(Function(fd) New Mono.Unix.UnixSymbolicLinkInfo(fd)) _
+            .Count(Function(fd) fd.Exists AndAlso fd.ContentsPath.EndsWith("/" & banco & ".mdb", StringComparison.OrdinalIgnoreCase))
+    End Function
+
     Public Shared Function Regras(ByVal banco As String) As DataTable
         Return Executa(banco, "SELECT * FROM SitTributaria ORDER BY CodigoNFE")
     End Function
