@@ -285,11 +285,12 @@ Public Class frmCFOPxSIT
 
     Private Sub btnEditar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnEditar.Click
         Dim existe As Boolean
-        ' This only checks that some row is selected. setRegra then reads CurrentRow, not this
-        ' row.
+        ' setRegra reads CurrentRow, so a selected row becomes current when the current row is not
+        ' selected.
         For Each row As DataGridViewRow In dgvRegras.Rows
             If row.Selected = True Then
                 existe = True
+                If Not dgvRegras.CurrentRow.Selected Then dgvRegras.CurrentCell = row.Cells(0)
                 Exit For
             End If
         Next
@@ -391,6 +392,7 @@ Public Class frmCFOPxSIT
         For Each row As DataGridViewRow In dgvRegras.Rows
             If row.Selected = True Then
                 existe = True
+                If Not dgvRegras.CurrentRow.Selected Then dgvRegras.CurrentCell = row.Cells(0)
                 Exit For
             End If
         Next
@@ -407,8 +409,8 @@ Public Class frmCFOPxSIT
 
     ''' <summary>
     ''' Codes are collected from every selected row. With more than one, the whole list is deleted
-    ''' after a confirmation that shows the count. With exactly one, the code is taken from
-    ''' CurrentRow through setRegra.
+    ''' after a confirmation that shows the count. With exactly one, that row's code is deleted,
+    ''' even when another row is current.
     ''' </summary>
     Public Sub eventoDelete()
         Dim existe As Boolean
@@ -442,7 +444,7 @@ Public Class frmCFOPxSIT
                     regra = New Regra
                     setRegra()
                     Me.Cursor = Cursors.WaitCursor
-                    regraBll.deleteRegra(regra.CodigoNFE)
+                    regraBll.deleteRegra(list(0))
                     System.Threading.Thread.Sleep(1500)
                     btnLimpar.PerformClick()
                     Me.Cursor = Cursors.Default

@@ -110,7 +110,7 @@ Public Class JobTests
                       f.btnEditar.PerformClick()
                       Assert.Equal("Por Favor Selecione Uma Regra!", t.Mensagens.Single())
 
-                      Tela.Seleciona(f.dgvRegras, 0)
+                      Tela.SelecionaOutra(f.dgvRegras, 0, 1)
                       f.btnEditar.PerformClick()
                       Dim c = t.Cadastro()
                       Assert.Equal("Edição de Regra", c.Text)
@@ -152,7 +152,7 @@ Public Class JobTests
         Tela.Roda(Sub(t)
                       TresRegras()
                       Dim f = t.Principal()
-                      Tela.Seleciona(f.dgvRegras, 0)
+                      Tela.SelecionaOutra(f.dgvRegras, 0, 2)
                       f.btnDuplicar.PerformClick()
                       Dim c = t.Cadastro()
                       Assert.Equal("Duplicação de Regra", c.Text)
@@ -175,7 +175,7 @@ Public Class JobTests
                       TresRegras()
                       Dim f = t.Principal()
                       t.Resposta = DialogResult.Yes
-                      Tela.Seleciona(f.dgvRegras, 0)
+                      Tela.SelecionaOutra(f.dgvRegras, 0, 1)
                       f.btnExcluir.PerformClick()
                       Assert.Equal("Deseja Deletar Esta Regra?", t.Mensagens.Single())
                       Assert.Equal({2L, 3L}, Tela.Regras("nfe01").Rows.Cast(Of DataRow).Select(Function(r) r("CodigoNFE")))

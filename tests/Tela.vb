@@ -102,6 +102,13 @@ Friend Class Tela
         c.cmbCSTNfe.SelectedIndex = 0
     End Sub
 
+    ''' <summary>Leaves one row selected and another current, as a ctrl-click that deselects the current row does.</summary>
+    Public Shared Sub SelecionaOutra(ByVal grade As DataGridView, ByVal selecionada As Integer, ByVal atual As Integer)
+        grade.CurrentCell = grade.Rows(atual).Cells(0)
+        grade.ClearSelection()
+        grade.Rows(selecionada).Selected = True
+    End Sub
+
     Public Shared Sub Seleciona(ByVal grade As DataGridView, ByVal ParamArray linhas() As Integer)
         grade.ClearSelection()
         grade.CurrentCell = grade.Rows(linhas(0)).Cells(0)
