@@ -18,8 +18,8 @@ Module Modulo
 
         Dim objeto As Control
 
-        ' Only direct children are cleared, and recursion goes only into GroupBox and TabControl,
-        ' so controls inside any other container keep their values.
+        ' Only direct children are cleared, and recursion goes only into GroupBox, TabControl and
+        ' its TabPages, so controls inside any other container keep their values.
         For Each objeto In tela.Controls
             If TypeOf (objeto) Is TextBox Then
 
@@ -44,7 +44,7 @@ Module Modulo
                 Dim chkObjeto As CheckBox = TryCast(objeto, CheckBox)
                 chkObjeto.Checked = False
 
-            ElseIf TypeOf (objeto) Is GroupBox Or TypeOf (objeto) Is TabControl Then
+            ElseIf TypeOf (objeto) Is GroupBox Or TypeOf (objeto) Is TabControl Or TypeOf (objeto) Is TabPage Then
 
                 limpaTela(objeto)
 

@@ -128,7 +128,7 @@ Public Class frmRegra 'aqui se cria a classe e assim se implementa a Resgra
                 If cmb.Enabled = True And cmb.Text = "" Then 'Se o combo tá habilitado e seu Text eguala a vazio
                     bolVerifyCampos = True 'Atributo booleano bolVerifyCampos vira True
                 End If
-            ElseIf TypeOf item Is GroupBox Or TypeOf item Is TabControl Then 'Se o item for um GroupBox ou TabControl
+            ElseIf TypeOf item Is GroupBox Or TypeOf item Is TabControl Or TypeOf item Is TabPage Then 'Se o item for um GroupBox, TabControl ou TabPage
                 verificaCampos(item) 'Recomeça o método com o item para se verificar novamente se não é ComboBox (Recursividade)
             End If
         Next
@@ -301,7 +301,7 @@ Public Class frmRegra 'aqui se cria a classe e assim se implementa a Resgra
             ElseIf TypeOf item Is CheckBox Then
                 Dim chk As CheckBox = TryCast(item, CheckBox)
                 chk.Checked = False
-            ElseIf TypeOf item Is GroupBox Or TypeOf item Is TabControl Then
+            ElseIf TypeOf item Is GroupBox Or TypeOf item Is TabControl Or TypeOf item Is TabPage Then
                 limpaTela(item)
             End If
         Next

@@ -10,13 +10,18 @@ Public Class ModuloTests
         Dim chk As New CheckBox With {.Checked = True}
         Dim painel As New Panel
         Dim txtNoPainel As New TextBox With {.Text = "fica"}
+        Dim abas As New TabControl
+        Dim aba As New TabPage
+        Dim txtNaAba As New TextBox With {.Text = "x"}
         cmbBDNfe.Items.AddRange({"Nfe01", "Nfe02"})
         cmbCFOP.Items.AddRange({"5102", "6102"})
         cmbBDNfe.SelectedIndex = 1
         cmbCFOP.SelectedIndex = 0
         grupo.Controls.AddRange({cmbBDNfe, cmbCFOP})
         painel.Controls.Add(txtNoPainel)
-        tela.Controls.AddRange({grupo, txt, chk, painel})
+        aba.Controls.Add(txtNaAba)
+        abas.TabPages.Add(aba)
+        tela.Controls.AddRange({grupo, txt, chk, painel, abas})
 
         limpaTela(tela)
 
@@ -25,6 +30,7 @@ Public Class ModuloTests
         Assert.Equal("", txt.Text)
         Assert.False(chk.Checked)
         Assert.Equal("fica", txtNoPainel.Text)
+        Assert.Equal("", txtNaAba.Text)
     End Sub
 
     <Fact>
