@@ -80,6 +80,13 @@ Public Class frmRegra 'aqui se cria a classe e assim se implementa a Resgra
             getInstance = instancia
         Else  'Caso a Tela já tenha sido cirada
             instancia.tipoTransact = tipoDeProcesso
+            If tipoDeProcesso = "N" Then
+                instancia.Text = "Cadastro de Regra"
+            ElseIf tipoDeProcesso = "D" Then
+                instancia.Text = "Duplicação de Regra"
+            ElseIf tipoDeProcesso = "E" Then
+                instancia.Text = "Edição de Regra"
+            End If
             If Not regra Is Nothing Then
                 instancia.mostraRegra(regra)
             Else
