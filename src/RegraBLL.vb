@@ -105,7 +105,7 @@ Public Class RegraBLL
 
     End Sub
 
-    Public Sub deletaVariasRegra(ByVal CodigosNfe As List(Of Integer))
+    Public Sub deletaVariasRegras(ByVal CodigosNfe As List(Of Integer))
 
         _regraDao.deletaVariasRegras(CodigosNfe)
 
@@ -177,7 +177,7 @@ Public Class RegraBLL
         Return dtNatureza
     End Function
 
-    Public Function filstraCSTByRegime(ByVal regime As Integer)
+    Public Function filtraCSTByRegime(ByVal regime As Integer)
 
         Dim strWhere As String = "RegimeCST = " & regime
 

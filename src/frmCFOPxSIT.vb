@@ -427,7 +427,7 @@ Public Class frmCFOPxSIT
                 If deletaMuitos = True Then
                     Me.Cursor = Cursors.WaitCursor
 
-                    regraBll.deletaVariasRegra(list)
+                    regraBll.deletaVariasRegras(list)
                     ' This blocks the UI thread for 1.5 s before the reload.
                     System.Threading.Thread.Sleep(1500)
                     ' Resetting the filters reloads the grid and combos, so values that belonged

@@ -28,7 +28,7 @@ Partial Class frmRegra
         Me.Label10 = New System.Windows.Forms.Label()
         Me.cmbCSTNfe = New System.Windows.Forms.ComboBox()
         Me.Label9 = New System.Windows.Forms.Label()
-        Me.cmbICSM = New System.Windows.Forms.ComboBox()
+        Me.cmbICMS = New System.Windows.Forms.ComboBox()
         Me.cmbCompoemTotal = New System.Windows.Forms.ComboBox()
         Me.cmbCST = New System.Windows.Forms.ComboBox()
         Me.cmbCFOP = New System.Windows.Forms.ComboBox()
@@ -82,7 +82,7 @@ Partial Class frmRegra
         Me.grpInformacoesRegras.Controls.Add(Me.Label10)
         Me.grpInformacoesRegras.Controls.Add(Me.cmbCSTNfe)
         Me.grpInformacoesRegras.Controls.Add(Me.Label9)
-        Me.grpInformacoesRegras.Controls.Add(Me.cmbICSM)
+        Me.grpInformacoesRegras.Controls.Add(Me.cmbICMS)
         Me.grpInformacoesRegras.Controls.Add(Me.cmbCompoemTotal)
         Me.grpInformacoesRegras.Controls.Add(Me.cmbCST)
         Me.grpInformacoesRegras.Controls.Add(Me.cmbCFOP)
@@ -149,16 +149,16 @@ Partial Class frmRegra
         Me.Label9.TabIndex = 17
         Me.Label9.Text = "Sit Tributária Nfe:"
         '
-        'cmbICSM
+        'cmbICMS
         '
-        Me.cmbICSM.AutoCompleteMode = System.Windows.Forms.AutoCompleteMode.SuggestAppend
-        Me.cmbICSM.AutoCompleteSource = System.Windows.Forms.AutoCompleteSource.ListItems
-        Me.cmbICSM.FormattingEnabled = True
-        Me.cmbICSM.Items.AddRange(New Object() {"Sim", "Não"})
-        Me.cmbICSM.Location = New System.Drawing.Point(93, 164)
-        Me.cmbICSM.Name = "cmbICSM"
-        Me.cmbICSM.Size = New System.Drawing.Size(73, 21)
-        Me.cmbICSM.TabIndex = 12
+        Me.cmbICMS.AutoCompleteMode = System.Windows.Forms.AutoCompleteMode.SuggestAppend
+        Me.cmbICMS.AutoCompleteSource = System.Windows.Forms.AutoCompleteSource.ListItems
+        Me.cmbICMS.FormattingEnabled = True
+        Me.cmbICMS.Items.AddRange(New Object() {"Sim", "Não"})
+        Me.cmbICMS.Location = New System.Drawing.Point(93, 164)
+        Me.cmbICMS.Name = "cmbICMS"
+        Me.cmbICMS.Size = New System.Drawing.Size(73, 21)
+        Me.cmbICMS.TabIndex = 12
         '
         'cmbCompoemTotal
         '
@@ -641,7 +641,7 @@ Partial Class frmRegra
     Friend WithEvents Label10 As System.Windows.Forms.Label
     Friend WithEvents cmbCSTNfe As System.Windows.Forms.ComboBox
     Friend WithEvents Label9 As System.Windows.Forms.Label
-    Friend WithEvents cmbICSM As System.Windows.Forms.ComboBox
+    Friend WithEvents cmbICMS As System.Windows.Forms.ComboBox
     Friend WithEvents cmbCompoemTotal As System.Windows.Forms.ComboBox
     Friend WithEvents cmbCST As System.Windows.Forms.ComboBox
     Friend WithEvents cmbCFOP As System.Windows.Forms.ComboBox

@@ -75,7 +75,7 @@ Public Class frmRegra 'aqui se cria a classe e assim se implementa a Resgra
             instancia.cmbRegime.SelectedIndex = RegimeDaEmpresa
             instancia.cmbRegime.Enabled = False
             If tipoDeProcesso = "N" Then
-                instancia.ajsutaComboOpN()
+                instancia.ajustaComboOpN()
             End If
             getInstance = instancia
         Else  'Caso a Tela já tenha sido cirada
@@ -99,7 +99,7 @@ Public Class frmRegra 'aqui se cria a classe e assim se implementa a Resgra
                 instancia.executaCombo = True
             End If
             If tipoDeProcesso = "N" Then
-                instancia.ajsutaComboOpN()
+                instancia.ajustaComboOpN()
             End If
             instancia.Visible = True
             instancia.cmbRegime.SelectedIndex = RegimeDaEmpresa
@@ -113,10 +113,10 @@ Public Class frmRegra 'aqui se cria a classe e assim se implementa a Resgra
     ''' Total "Sim" and the rest "Não". The PIS, Cofins and IPI handlers then disable their CST
     ''' fields.
     ''' </summary>
-    Public Sub ajsutaComboOpN()
+    Public Sub ajustaComboOpN()
         instancia.cmbCompoemTotal.SelectedIndex = 0
         instancia.cmbOperacaoPropria.SelectedIndex = 1
-        instancia.cmbICSM.SelectedIndex = 1
+        instancia.cmbICMS.SelectedIndex = 1
         instancia.cmbIPI.SelectedIndex = 1
         instancia.cmbCofins.SelectedIndex = 1
         instancia.cmbPIS.SelectedIndex = 1
@@ -179,9 +179,9 @@ Public Class frmRegra 'aqui se cria a classe e assim se implementa a Resgra
         End If
 
         If regra.PermiteIcms = False Then
-            cmbICSM.Text = "Não"
+            cmbICMS.Text = "Não"
         Else
-            cmbICSM.Text = "Sim"
+            cmbICMS.Text = "Sim"
         End If
 
         If regra.OperacaoPropria = False Then
@@ -243,7 +243,7 @@ Public Class frmRegra 'aqui se cria a classe e assim se implementa a Resgra
         regra.Natureza = cmbNatureza.Text
         ' This stores the combo text itself, while mostraRegra tests CompoeTotal against "S".
         regra.CompoeTotal = cmbCompoemTotal.Text
-        If cmbICSM.Text = "Não" Then
+        If cmbICMS.Text = "Não" Then
             regra.PermiteIcms = False
         Else
             regra.PermiteIcms = True
@@ -611,9 +611,9 @@ Public Class frmRegra 'aqui se cria a classe e assim se implementa a Resgra
     Private Sub cmbRegime_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbRegime.SelectedIndexChanged
         ' The index is 0 for "Regime Normal", 1 for "Simples Nacional" and -1 when cleared. Both
         ' CST selections are reset because the lists change.
-        atualizaCombo(cmbCST, _regraBll.filstraCSTByRegime(cmbRegime.SelectedIndex))
+        atualizaCombo(cmbCST, _regraBll.filtraCSTByRegime(cmbRegime.SelectedIndex))
         configuraCST()
-        atualizaCombo(cmbCSTNfe, _regraBll.filstraCSTByRegime(cmbRegime.SelectedIndex))
+        atualizaCombo(cmbCSTNfe, _regraBll.filtraCSTByRegime(cmbRegime.SelectedIndex))
         configuraCSTNFe()
         cmbCST.SelectedIndex = -1
         cmbCSTNfe.SelectedIndex = -1
