@@ -32,17 +32,16 @@ Public Class Connection
 
     Public Function getStrConnection() As String
 
-        Dim strConnection As String
         Dim strSQL As String = "Select BancoDeDados From Empresa"
         ' This local shadows the field, so the field is left untouched here.
         Dim ConnectionString As String
-        Dim Conex As OleDb.OleDbConnection
+        Dim Conex As OleDbConnection
         Dim Cmd As OleDbCommand
         Dim dtreader As OleDbDataReader = Nothing
 
         ConnectionString = "Provider=Microsoft.Jet.OLEDB.4.0; Data Source=" & App_Path() & "Empresa.mdb;User Id=admin;Password=;"
 
-        Conex = New OleDb.OleDbConnection(ConnectionString)
+        Conex = New OleDbConnection(ConnectionString)
         Cmd = New OleDbCommand(strSQL, Conex)
 
         Try
@@ -55,9 +54,7 @@ Public Class Connection
             ' Only the first Empresa row is used. With no rows, or after an error, the function
             ' returns Nothing.
             If dtreader.Read() Then
-                strConnection = dtreader("BancoDeDados")
-
-                Return strConnection
+                Return dtreader("BancoDeDados")
             End If
         Catch ex As Exception
             MsgBox("(Get Emp Connection) | Erro" + ex.Message(), MsgBoxStyle.Information, "Garmevio !")
@@ -74,24 +71,20 @@ Public Class Connection
 
         ' Reads Empresa.mdb on every call. The connection is returned unopened; the caller opens
         ' and disposes it.
-        Dim strConnEmp01 As String = "Provider=Microsoft.Jet.OLEDB.4.0; Data Source=" & getStrConnection() & ";User Id=admin;Password=;"
-        Dim conn As OleDbConnection = New OleDbConnection(strConnEmp01)
-        Return conn
+        Return New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0; Data Source=" & getStrConnection() & ";User Id=admin;Password=;")
 
     End Function
 
     Public Function getConnectionEmpresa() As OleDbConnection
 
         ConnectionString = "Provider=Microsoft.Jet.OLEDB.4.0; Data Source=" & App_Path() & "Empresa.mdb;User Id=admin;Password=;" '...Banco Empresa 
-        Dim conn As OleDbConnection = New OleDbConnection(ConnectionString)
-        Return conn
+        Return New OleDbConnection(ConnectionString)
 
     End Function
 
     Public Function getConnectionNfe01() As OleDbConnection
 
-        Dim conn As OleDbConnection = New OleDbConnection(ConnectionStringNFe) '...Banco Nfe01
-        Return conn
+        Return New OleDbConnection(ConnectionStringNFe) '...Banco Nfe01
 
     End Function
 

@@ -119,7 +119,6 @@ Public Class RegraBLL
 
     Public Function getAllRegras() As DataTable
         ' Replaced here, so later filtrarRegra calls see this load.
-        dtRegras = New DataTable
         dtRegras = _regraDao.getAllRegras()
         Return dtRegras
     End Function
@@ -148,13 +147,13 @@ Public Class RegraBLL
 
     Public Function getCFOP(ByVal natureza As String) As DataView
 
-        Dim param As String = _regraDao.verificaTipoNatureza(natureza)
+        Dim tipo As String = _regraDao.verificaTipoNatureza(natureza)
         Dim strWhere As String
 
         ' "E" gives 1000 to 3999 and "S" gives 5000 up. For example, 2102 passes for "E" and 5102
         ' for "S", while 4000 to 4999 never appear. Any other type returns Nothing, so callers
         ' must check.
-        Select Case param
+        Select Case tipo
             Case "E"
                 'Cfop Entrada
                 strWhere = "CodigoCfop >= 1000 and CodigoCfop <= 3999"

@@ -240,8 +240,7 @@ Public Class RegraDAO : Implements IRegraDAO
     ''' </summary>
     Public Function getRegime() As Integer
         sql = "SELECT regime FROM empresa"
-        Dim con As New OleDbConnection()
-        con = Connection.getInstance().getConnectionEmpresa()
+        Dim con As OleDbConnection = Connection.getInstance().getConnectionEmpresa()
 
         cmd = New OleDbCommand(sql, con)
 

@@ -70,19 +70,18 @@ Public Class frmCFOPxSIT
     ''' carregaCombos instead loads distinct values per column.
     ''' </summary>
     Public Sub aarregaCombos()
-        Dim nomeTabelas As New DataTable
-        nomeTabelas = regraBll.getAllRegras
+        Dim nomeTabelas As DataTable = regraBll.getAllRegras
 
         ''Carrega Todos os Combos
 
-        Me.cmbCFOP.ValueMember = Trim("Cfop")
-        Me.cmbCFOP.DisplayMember = Trim("Cfop")
+        Me.cmbCFOP.ValueMember = "Cfop"
+        Me.cmbCFOP.DisplayMember = "Cfop"
         Me.cmbCFOP.DataSource = nomeTabelas
         Me.cmbCFOP.Items.Add("")
         Me.cmbCFOP.SelectedIndex = -1
 
-        Me.cmbCST.ValueMember = Trim("SitTributaria")
-        Me.cmbCST.DisplayMember = Trim("SitTributaria")
+        Me.cmbCST.ValueMember = "SitTributaria"
+        Me.cmbCST.DisplayMember = "SitTributaria"
         Me.cmbCST.DataSource = nomeTabelas
         Me.cmbCST.SelectedIndex = -1
 
@@ -91,8 +90,8 @@ Public Class frmCFOPxSIT
         Me.cmbCSTNFe.DataSource = nomeTabelas
         Me.cmbCSTNFe.SelectedIndex = -1
 
-        Me.cmbEstado.ValueMember = Trim("Estado")
-        Me.cmbEstado.DisplayMember = Trim("Estado")
+        Me.cmbEstado.ValueMember = "Estado"
+        Me.cmbEstado.DisplayMember = "Estado"
         Me.cmbEstado.DataSource = nomeTabelas
         Me.cmbEstado.SelectedIndex = -1
 
@@ -119,8 +118,8 @@ Public Class frmCFOPxSIT
             Dim dt As New DataTable
             da.Fill(dt)
 
-            Me.cmbCFOP.ValueMember = Trim("Cfop")
-            Me.cmbCFOP.DisplayMember = Trim("Cfop")
+            Me.cmbCFOP.ValueMember = "Cfop"
+            Me.cmbCFOP.DisplayMember = "Cfop"
             Me.cmbCFOP.DataSource = dt
             ' Binding selects the first row. Clearing the text keeps that value from becoming a
             ' filter, and clearing the selection lets a user pick it.
@@ -133,8 +132,8 @@ Public Class frmCFOPxSIT
             dt = New DataTable
             da.Fill(dt)
 
-            Me.cmbCST.ValueMember = Trim("SitTributaria")
-            Me.cmbCST.DisplayMember = Trim("SitTributaria")
+            Me.cmbCST.ValueMember = "SitTributaria"
+            Me.cmbCST.DisplayMember = "SitTributaria"
             Me.cmbCST.DataSource = dt
             Me.cmbCST.Text = ""
             Me.cmbCST.SelectedIndex = -1
@@ -157,8 +156,8 @@ Public Class frmCFOPxSIT
             dt = New DataTable
             da.Fill(dt)
 
-            Me.cmbEstado.ValueMember = Trim("Estado")
-            Me.cmbEstado.DisplayMember = Trim("Estado")
+            Me.cmbEstado.ValueMember = "Estado"
+            Me.cmbEstado.DisplayMember = "Estado"
             Me.cmbEstado.DataSource = dt
             Me.cmbEstado.Text = ""
             Me.cmbEstado.SelectedIndex = -1
@@ -197,7 +196,7 @@ Public Class frmCFOPxSIT
     ''' </summary>
     Public Function montaFiltro() As String
 
-        Dim cfop, sitTributaria, sitTributariaNfe, estado, natureza, filtro, aux, opProp As String
+        Dim cfop, sitTributaria, sitTributariaNfe, estado, natureza, pessoa, opProp As String
 
         'Monta Filtro do Cfop
         If Not cmbCFOP.Text = "" Then
@@ -235,16 +234,15 @@ Public Class frmCFOPxSIT
         End If
 
         If Not cmbPessoa.Text = "" Then
-            aux = cmbPessoa.Text
             ' Only "Fisica" maps to 'F'. Any other non-empty text, typed or picked, filters on
             ' 'J'.
-            If aux = "Fisica" Then
-                aux = "'F'"
+            If cmbPessoa.Text = "Fisica" Then
+                pessoa = "'F'"
             Else
-                aux = "'J'"
+                pessoa = "'J'"
             End If
         Else
-            aux = "'%'"
+            pessoa = "'%'"
         End If
 
         'Monta Filtro Operação Propria
@@ -262,9 +260,7 @@ Public Class frmCFOPxSIT
         End If
 
         ' Monta Filtro Total
-        filtro = "Cfop like " & cfop & " and Natureza like " & natureza & " and Pessoa like " & aux & " and Estado like " & estado & " and [Sit Tributaria Nfe] like " & sitTributariaNfe & " and [Sit Tributaria] like " & sitTributaria & opProp
-
-        Return filtro
+        Return "Cfop like " & cfop & " and Natureza like " & natureza & " and Pessoa like " & pessoa & " and Estado like " & estado & " and [Sit Tributaria Nfe] like " & sitTributariaNfe & " and [Sit Tributaria] like " & sitTributaria & opProp
 
     End Function
 
@@ -278,7 +274,7 @@ Public Class frmCFOPxSIT
 
     Private Sub btnNovo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnNovo.Click
         ' There is no rule yet, so Nothing is passed along with the "N" mode.
-        Dim novo As frmRegra = frmRegra.getInstance("N", Nothing)
+        frmRegra.getInstance("N", Nothing)
 
 
     End Sub
@@ -297,7 +293,7 @@ Public Class frmCFOPxSIT
         If existe = True Then
             regra = New Regra
             setRegra()
-            Dim editar As frmRegra = frmRegra.getInstance("E", regra)
+            frmRegra.getInstance("E", regra)
 
         Else
             MsgBox("Por Favor Selecione Uma Regra!", MsgBoxStyle.Information, "Garmevio !")
@@ -353,7 +349,7 @@ Public Class frmCFOPxSIT
         If dgvRegras.CurrentRow IsNot Nothing AndAlso Not dgvRegras.CurrentRow.Index < 0 Then
             regra = New Regra
             setRegra()
-            Dim editar As frmRegra = frmRegra.getInstance("E", regra)
+            frmRegra.getInstance("E", regra)
         End If
     End Sub
 
@@ -399,7 +395,7 @@ Public Class frmCFOPxSIT
         If existe = True Then
             regra = New Regra
             setRegra()
-            Dim editar As frmRegra = frmRegra.getInstance("D", regra)
+            frmRegra.getInstance("D", regra)
 
         Else
             MsgBox("Por Favor Selecione Uma Regra!", MsgBoxStyle.Information, "Garmevio !")
@@ -414,20 +410,20 @@ Public Class frmCFOPxSIT
     ''' </summary>
     Public Sub eventoDelete()
         Dim existe As Boolean
-        Dim list As List(Of Integer) = New List(Of Integer)
+        Dim codigos As New List(Of Integer)
         For Each row As DataGridViewRow In dgvRegras.Rows
             If row.Selected = True Then
                 existe = True
-                list.Add(row.Cells("CodigoNFE").Value)
+                codigos.Add(row.Cells("CodigoNFE").Value)
             End If
         Next
         If existe = True Then
-            If list.Count > 1 Then
-                Dim deletaMuitos As Boolean = MsgBox("Serão Deletadas " & list.Count & " Regras Deseja Continuar?", MsgBoxStyle.Information + MsgBoxStyle.YesNo, "Garmevio !") = MsgBoxResult.Yes
+            If codigos.Count > 1 Then
+                Dim deletaMuitos As Boolean = MsgBox("Serão Deletadas " & codigos.Count & " Regras Deseja Continuar?", MsgBoxStyle.Information + MsgBoxStyle.YesNo, "Garmevio !") = MsgBoxResult.Yes
                 If deletaMuitos = True Then
                     Me.Cursor = Cursors.WaitCursor
 
-                    regraBll.deletaVariasRegras(list)
+                    regraBll.deletaVariasRegras(codigos)
                     ' This blocks the UI thread for 1.5 s before the reload.
                     System.Threading.Thread.Sleep(1500)
                     ' Resetting the filters reloads the grid and combos, so values that belonged
@@ -444,7 +440,7 @@ Public Class frmCFOPxSIT
                     regra = New Regra
                     setRegra()
                     Me.Cursor = Cursors.WaitCursor
-                    regraBll.deleteRegra(list(0))
+                    regraBll.deleteRegra(codigos(0))
                     System.Threading.Thread.Sleep(1500)
                     btnLimpar.PerformClick()
                     Me.Cursor = Cursors.Default
