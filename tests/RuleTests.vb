@@ -70,9 +70,7 @@ Public Class RuleTests
                       Dim f = t.Principal()
                       f.btnNovo.PerformClick()
                       Dim c = t.Cadastro()
-                      c.cmbEstado.Text = "SP"
-                      c.cmbNatureza.Text = "Venda de Mercadoria"
-                      c.cmbCFOP.Text = "5102"
+                      Tela.Preenche(c, "SP", "5102")
                       c.cmbOrigem.SelectedIndex = 1
                       c.cmbCST.SelectedValue = "60"
                       c.cmbCSTNfe.SelectedValue = "00"
